@@ -417,6 +417,7 @@ Public Class mFrmH0908YK
             .gudtチェックボックス項目Data = gudtチェックボックス項目Data
             ReDim .gudtラジオボックス項目Data(UBound(gudtラジオボックス項目Data) + 1)
             .gudtラジオボックス項目Data = gudtラジオボックス項目Data
+            subCommand_処理()
             ReDim .gudt項目Data(UBound(gudt項目Data) + 1)
             .gudt項目Data = gudt項目Data
 
@@ -2306,7 +2307,7 @@ Public Class mFrmH0908YK
     ''' 0 is success, 1 is cancel, 2 is a wrong extension and anything else is an error. Each status
     ''' shows its message in the footer.
     ''' </summary>
-    Private Function subPDFFile_Out() As Integer
+    Friend Shared Function subPDFFile_Out() As Integer
         Dim wintRtn_G As Integer
 
         gobjCommDB.mstrCSV_Write_Title = Replace(Replace(gHeaderTitle, "　", ""), " ", "") & "ＰＤＦ書出し"
