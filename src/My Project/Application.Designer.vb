@@ -2,13 +2,10 @@ Namespace My
     Partial Friend Class MyApplication
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.H0908YK.mFrmH0908YK
-            ' F1 closes the main form while the print-range screen's modal loop runs. Mono addresses the
-            ' end of the message loop to the main form's window, which is gone by then, so the end is
-            ' asked for again without it.
-            AddHandler Me.MainForm.FormClosed, Sub()
-                                                   Me.ApplicationContext.MainForm = Nothing
-                                                   System.Windows.Forms.Application.ExitThread()
-                                               End Sub
+            ' F1 closes the main form from inside the print-range screen's modal loop; under Mono the
+            ' message loop then never ends. That close waits until the screen's ShowDialog returns,
+            ' where FrmH0908YK_Shown closes the main form again.
+            AddHandler Me.MainForm.FormClosing, Sub(sender, e) e.Cancel = gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Modal
         End Sub
     End Class
 End Namespace

@@ -92,12 +92,8 @@ Friend Module TestUi
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub() Tick(deadline)
         timer.Start()
-        Dim context As New ApplicationContext(host)
-        AddHandler host.FormClosed, Sub()                      'as the start does (My Project)
-                                        context.MainForm = Nothing
-                                        Application.ExitThread()
-                                    End Sub
-        Application.Run(context)
+        AddHandler host.FormClosing, Sub(sender, e) e.Cancel = gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Modal   'as the start does
+        Application.Run(host)
         timer.Stop()
         If mError IsNot Nothing Then Throw New Exception("step failed", mError)
         Assert.True(mSteps.Count = 0, "steps left: " & mSteps.Count)
