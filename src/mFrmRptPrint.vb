@@ -11,15 +11,15 @@ Public Class mFrmRptPrint
     Private mintRow As Integer                              '次に印字する行
     Private mintPage As Integer
     Private mstrHeader(8) As String
-    Private mfntTitle As New Font("MS UI Gothic", 16, FontStyle.Bold)
-    Private mfnt As New Font("MS UI Gothic", 9)
+    Private mfntTitle As New Font("MS UI Gothic", 14, FontStyle.Bold)
+    Private mfnt As New Font("MS UI Gothic", 8)
 
-    Private Const C_行高 As Integer = 18
-    Private Const C_明細開始 As Integer = 150
-    Private Const C_明細終了 As Integer = 790
-    '列の位置（1/100インチ、A4横）と右寄せ
-    Private mintColX() As Integer = {30, 130, 330, 430, 630, 730, 830, 930, 1030}
-    Private mintColW() As Integer = {95, 200, 95, 200, 100, 100, 100, 100, 100}
+    Private Const C_行高 As Integer = 16
+    Private Const C_明細開始 As Integer = 170
+    Private Const C_明細終了 As Integer = 1120
+    '列の位置（1/100インチ、A4縦）と右寄せ
+    Private mintColX() As Integer = {25, 100, 245, 320, 465, 535, 605, 675, 745}
+    Private mintColW() As Integer = {70, 140, 70, 140, 68, 68, 68, 68, 68}
     Private mblnColR() As Boolean = {True, False, True, False, True, True, True, True, True}
 
     Public Sub New()
@@ -30,15 +30,16 @@ Public Class mFrmRptPrint
         mppvPreview.Dock = DockStyle.Fill
         mppvPreview.Zoom = 0.8
         Me.Controls.Add(mppvPreview)
-        mprtDoc.DefaultPageSettings.Landscape = True
         mprtDoc.DocumentName = gstrPGMID
     End Sub
 
     Private Sub mFrmRptPrint_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         subHeader_Set()
+        If gintPrintType = 1 Then mppvPreview.Document = mprtDoc         '表示
+    End Sub
+
+    Private Sub mFrmRptPrint_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
         Select Case gintPrintType
-            Case 1      '表示
-                mppvPreview.Document = mprtDoc
             Case 2      '即印字
                 If Len(gstrPrinterNm) > 0 Then mprtDoc.PrinterSettings.PrinterName = gstrPrinterNm
                 mprtDoc.PrintController = New System.Drawing.Printing.StandardPrintController
@@ -81,8 +82,24 @@ Public Class mFrmRptPrint
     End Sub
 
     Private Sub mprtDoc_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles mprtDoc.PrintPage
-        e.HasMorePages = fncPage_Draw(e.Graphics)
+        Dim wbmp As Bitmap = Nothing
+        e.HasMorePages = fncPage_Bitmap(wbmp)
+        e.Graphics.DrawImage(wbmp, 0, 0, 827, 1169)
+        wbmp.Dispose()
     End Sub
+
+    ''' <summary>
+    ''' １ページをA4縦（8.27×11.69インチ）200dpiの画像に描く。プレビュー・印刷・ＰＤＦとも同じ画像。
+    ''' </summary>
+    Private Function fncPage_Bitmap(ByRef bmp As Bitmap) As Boolean
+        bmp = New Bitmap(1654, 2338)
+        bmp.SetResolution(100, 100)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            g.ScaleTransform(2, 2)
+            Return fncPage_Draw(g)
+        End Using
+    End Function
 
     ''' <summary>
     ''' １ページを描く（単位1/100インチ）。続きのページがある時True。
@@ -94,19 +111,19 @@ Public Class mFrmRptPrint
 
         mintPage += 1
         With gFrm売掛繰越
-            g.DrawString(gHeaderTitle, mfntTitle, Brushes.Black, 400, 30)
-            g.DrawString(gstrPGMID, mfnt, Brushes.Black, 30, 30)
-            g.DrawString("Page " & mintPage, mfnt, Brushes.Black, 1030, 30)
-            g.DrawString(.lbl締日.Text & " " & .txt締日.Text & "　　" & .lbl基準日.Text & " " & .txt基準日.Text, mfnt, Brushes.Black, 30, 80)
-            g.DrawString(.lbl担当者.Text & " " & .txt担当者From.Text & " " & .lbl担当者From.Text & " ～ " & .txt担当者To.Text & " " & .lbl担当者To.Text, mfnt, Brushes.Black, 30, 98)
-            g.DrawString(.lbl顧客.Text & " " & .txt顧客From.Text & " " & .lbl顧客from.Text & " ～ " & .txt顧客To.Text & " " & .lbl顧客to.Text, mfnt, Brushes.Black, 30, 116)
+            g.DrawString(gHeaderTitle, mfntTitle, Brushes.Black, 250, 30)
+            g.DrawString(gstrPGMID, mfnt, Brushes.Black, 25, 30)
+            g.DrawString("Page " & mintPage, mfnt, Brushes.Black, 745, 30)
+            g.DrawString(.lbl締日.Text & " " & .txt締日.Text & "　　" & .lbl基準日.Text & " " & .txt基準日.Text, mfnt, Brushes.Black, 25, 80)
+            g.DrawString(.lbl担当者.Text & " " & .txt担当者From.Text & " " & .lbl担当者From.Text & " ～ " & .txt担当者To.Text & " " & .lbl担当者To.Text, mfnt, Brushes.Black, 25, 98)
+            g.DrawString(.lbl顧客.Text & " " & .txt顧客From.Text & " " & .lbl顧客from.Text & " ～ " & .txt顧客To.Text & " " & .lbl顧客to.Text, mfnt, Brushes.Black, 25, 116)
         End With
 
         wintY = C_明細開始 - C_行高 - 6
         For wI = 0 To 8
             subCell_Draw(g, wI, mstrHeader(wI), wintY)
         Next
-        g.DrawLine(Pens.Black, 30, C_明細開始 - 4, 1130, C_明細開始 - 4)
+        g.DrawLine(Pens.Black, 25, C_明細開始 - 4, 815, C_明細開始 - 4)
 
         wintY = C_明細開始
         Do While mintRow < gdtbDisp.Rows.Count And wintY + C_行高 <= C_明細終了
@@ -128,14 +145,14 @@ Public Class mFrmRptPrint
     End Function
 
     Private Sub subCell_Draw(ByVal g As Graphics, ByVal intCol As Integer, ByVal strText As String, ByVal intY As Integer)
-        Using wsf As New StringFormat
+        Using wsf As New StringFormat(StringFormatFlags.NoWrap)
             If mblnColR(intCol) Then wsf.Alignment = StringAlignment.Far
-            g.DrawString(strText, mfnt, Brushes.Black, New RectangleF(mintColX(intCol), intY, mintColW(intCol), C_行高), wsf)
+            g.DrawString(strText, mfnt, Brushes.Black, New RectangleF(mintColX(intCol), intY, mintColW(intCol), C_行高 * 2), wsf)
         End Using
     End Sub
 
     ''' <summary>
-    ''' 帳票の各ページを150dpiの画像に描き、PDFsharpでＰＤＦに書き出す。
+    ''' 帳票の各ページの画像をPDFsharpでＰＤＦに書き出す。
     ''' </summary>
     Private Sub subPDF_Write(ByVal strFile As String)
         Dim wpdf As New PdfSharp.Pdf.PdfDocument
@@ -144,23 +161,17 @@ Public Class mFrmRptPrint
         mintRow = 0
         mintPage = 0
         Do While wblnMore
-            Using wbmp As New Bitmap(1754, 1240)
-                wbmp.SetResolution(150, 150)
-                Using g As Graphics = Graphics.FromImage(wbmp)
-                    g.Clear(Color.White)
-                    g.PageUnit = GraphicsUnit.Inch
-                    g.PageScale = 0.01
-                    wblnMore = fncPage_Draw(g)
-                End Using
-                Dim wpage As PdfSharp.Pdf.PdfPage = wpdf.AddPage()
-                wpage.Width = PdfSharp.Drawing.XUnit.FromInch(11.69)
-                wpage.Height = PdfSharp.Drawing.XUnit.FromInch(8.27)
-                Using wms As New System.IO.MemoryStream
-                    wbmp.Save(wms, System.Drawing.Imaging.ImageFormat.Png)
-                    wms.Position = 0
-                    Using gfx As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(wpage)
-                        gfx.DrawImage(PdfSharp.Drawing.XImage.FromStream(wms), 0, 0, wpage.Width.Point, wpage.Height.Point)
-                    End Using
+            Dim wbmp As Bitmap = Nothing
+            wblnMore = fncPage_Bitmap(wbmp)
+            Dim wpage As PdfSharp.Pdf.PdfPage = wpdf.AddPage()
+            wpage.Width = PdfSharp.Drawing.XUnit.FromInch(8.27)
+            wpage.Height = PdfSharp.Drawing.XUnit.FromInch(11.69)
+            Using wms As New System.IO.MemoryStream
+                wbmp.Save(wms, System.Drawing.Imaging.ImageFormat.Png)
+                wbmp.Dispose()
+                wms.Position = 0
+                Using gfx As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(wpage)
+                    gfx.DrawImage(PdfSharp.Drawing.XImage.FromStream(wms), 0, 0, wpage.Width.Point, wpage.Height.Point)
                 End Using
             End Using
         Loop
