@@ -601,7 +601,7 @@ Public Class mFrmH0908YK
     ''' <summary>
     ''' Looks for the screen definition in the shared system folder first and falls back to the
     ''' application folder. A missing file gets a default written in its place. A file that can't be
-    ''' read shows a message and closes the form.
+    ''' read shows a message and ends the program, as a failed start does.
     ''' </summary>
     Private Sub subXml_画面定義_Read()
         '------------------------------------------------------------------
@@ -648,7 +648,7 @@ Public Class mFrmH0908YK
                 ' The reader is closed here as well, because an exception after Deserialize skips
                 ' the Close in the Try block.
                 sr.Close()
-                Me.Close()
+                End
                 Exit Sub
             End Try
         Else                 'ファイルは存在しない。
