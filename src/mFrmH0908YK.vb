@@ -1746,8 +1746,8 @@ Public Class mFrmH0908YK
                     For wIndex_K = 0 To gdtbKyakuS.Rows.Count - 1
                         wdrKyaku = gdtbKyakuS.Rows(wIndex_K)
 
-                        wKeys(0) = CLng(wdrKyaku.Item("CD"))
-                        wKeys(1) = CLng(wdrTanto.Item("CD"))
+                        wKeys(0) = CLng(wdrTanto.Item("CD"))
+                        wKeys(1) = CLng(wdrKyaku.Item("CD"))
                         wdrMain = gdtbMain.Rows.Find(wKeys)
                         If wdrMain Is Nothing Then
                             wdrMain = gdtbMain.NewRow

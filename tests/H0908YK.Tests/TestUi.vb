@@ -11,6 +11,7 @@ Friend Module TestUi
 
     Private mSteps As New Queue(Of KeyValuePair(Of Type, Action))
     Private mRunning As New List(Of Form)
+    Private mSeen As New List(Of Form)                      'disposed after the run, before a finalizer does it
     Private mIni As clsCommDB.XmlData初期設定
     Private mError As Exception
 
@@ -95,6 +96,10 @@ Friend Module TestUi
         AddHandler host.FormClosing, Sub(sender, e) e.Cancel = gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Modal   'as the start does
         Application.Run(host)
         timer.Stop()
+        For Each f As Form In mSeen
+            f.Dispose()
+        Next
+        mSeen.Clear()
         If mError IsNot Nothing Then Throw New Exception("step failed", mError)
         Assert.True(mSteps.Count = 0, "steps left: " & mSteps.Count)
     End Sub
@@ -109,6 +114,7 @@ Friend Module TestUi
     Private Sub Tick(ByVal deadline As Date)
         Dim top As Form = TopForm()
         If top Is Nothing Then Exit Sub
+        If Not mSeen.Contains(top) Then mSeen.Add(top)
         If Now > deadline Then
             mSteps.Clear()
             top.Close()
