@@ -67,6 +67,26 @@ Friend Module TestUi
         c.subXML初期設定_WRITE()
     End Sub
 
+    ''' <summary>
+    ''' Staff 1 and 2; customers 1 to 3 closing at month end and 4 on the 15th; credit sales with
+    ''' their tax lines, a cash sale and payments before, in and after 2024/02.
+    ''' </summary>
+    Public Sub SampleData()
+        Dim k As String = CStr(Company)
+        Sql("DELETE FROM tanto WHERE kaisya = " & k, "DELETE FROM kmf WHERE kaisya = " & k,
+            "DELETE FROM uriage WHERE kaisya = " & k, "DELETE FROM nyukin WHERE kaisya = " & k,
+            "INSERT INTO tanto VALUES (" & k & ", 1, '山田'), (" & k & ", 2, '佐藤')",
+            "INSERT INTO kmf VALUES (" & k & ", 1, '顧客Ａ', 99), (" & k & ", 2, '顧客Ｂ', 99), (" & k & ", 3, '顧客Ｃ', 99), (" & k & ", 4, '顧客Ｄ', 15)",
+            "INSERT INTO uriage VALUES " &
+            "(" & k & ", 20240115, 1, 1, 3, 11000, 1000), (" & k & ", 20240115, 1, 1, 0, 1000, 1000)," &
+            "(" & k & ", 20240210, 1, 1, 3, 22000, 2000), (" & k & ", 20240210, 1, 1, 0, 2000, 2000)," &
+            "(" & k & ", 20240212, 2, 1, 3, 5500, 500), (" & k & ", 20240212, 2, 1, 0, 500, 500)," &
+            "(" & k & ", 20240218, 1, 2, 3, 1100, 100), (" & k & ", 20240218, 1, 2, 0, 100, 100)," &
+            "(" & k & ", 20240215, 3, 2, 1, 3300, 300), (" & k & ", 20240305, 1, 1, 3, 9999, 0)," &
+            "(" & k & ", 20240210, 4, 1, 3, 7000, 0)",
+            "INSERT INTO nyukin VALUES (" & k & ", 20240120, 1, 1, 5000), (" & k & ", 20240220, 1, 1, 10000), (" & k & ", 20240225, 2, 2, 3000)")
+    End Sub
+
     ''' <summary>Runs SQL statements on the program's database.</summary>
     Public Sub Sql(ParamArray statements() As String)
         Using cnn As New Npgsql.NpgsqlConnection(ShippedIni().Xmlオラクル)
