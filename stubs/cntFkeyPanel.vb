@@ -26,8 +26,8 @@ Namespace cntFkeyPanel
                     .Tag = wI
                     .BorderStyle = BorderStyle.FixedSingle
                     .TextAlign = ContentAlignment.MiddleCenter
-                    .Size = New Size(80, 32)
-                    .Location = New Point(4 + ((wI - 1) Mod 12) * 83, 26 + ((wI - 1) \ 12) * 35)
+                    .Size = New Size(80, 28)
+                    .Location = New Point(4 + ((wI - 1) Mod 12) * 83, 22 + ((wI - 1) \ 12) * 31)
                     .Visible = False
                 End With
                 AddHandler mlblKey(wI).Click, AddressOf subKey_Click

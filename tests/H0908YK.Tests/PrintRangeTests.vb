@@ -47,12 +47,18 @@ Public Class PrintRangeTests
     <Fact>
     Public Sub F12WithStaffFromAboveToOpensNoResult()
         Dim errorOn As Boolean
+        Dim names As String = Nothing
         OnScreen(Sub()
-                     Type(gFrmプリント範囲.txt担当者To, "1")
-                     Type(gFrmプリント範囲.txt担当者From, "2")
-                     Press(gFrmプリント範囲, Keys.F12)
-                     errorOn = gFrmプリント範囲.mblnERR_On
+                     With gFrmプリント範囲
+                         Type(.txt担当者To, "1")
+                         Type(.txt担当者From, "2")
+                         Type(.txt得意先To, "77")
+                         names = .lbl担当者NmFrom.Text & "," & .lbl担当者NmTo.Text & "," & .lbl得意先NmTo.Text
+                         Press(gFrmプリント範囲, Keys.F12)
+                         errorOn = .mblnERR_On
+                     End With
                  End Sub)
+        Assert.Equal("佐藤,山田,", names)                          'names from the masters, blank when none
         Assert.Equal({"担当者の範囲指定が正しくありません。（開始＞終了）"}, Messages)
         Assert.True(errorOn)
     End Sub
