@@ -43,6 +43,16 @@ Public Class CsvTests
     End Sub
 
     <Fact>
+    Public Sub OtherExtensionWritesNoFile()
+        Dim message As String = Nothing
+        Dim other As String = IO.Path.ChangeExtension(mFile, ".txt")
+        Answers.Enqueue(other)
+        F8(message)
+        Assert.Equal("ファイルの種類が違うため、書出しを中止しました。", message)
+        Assert.False(IO.File.Exists(other))
+    End Sub
+
+    <Fact>
     Public Sub CancelWritesNoFile()
         Dim message As String = Nothing
         Answers.Enqueue("")

@@ -49,7 +49,7 @@ Friend Module TestUi
 
     Public Function ShippedIni() As clsCommDB.XmlData初期設定
         If mIni.Xmlオラクル Is Nothing Then
-            Dim c As New clsCommDB With {.mstrPATH = AppPath}
+            Dim c As New clsCommDB With {.mstrPATH = AppPath & "/shipped"}
             Assert.True(c.pfc共通開始())
             mIni = c.Xml初期設定
         End If
