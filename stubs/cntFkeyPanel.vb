@@ -26,15 +26,15 @@ Namespace cntFkeyPanel
                     .Tag = wI
                     .BorderStyle = BorderStyle.FixedSingle
                     .TextAlign = ContentAlignment.MiddleCenter
-                    .Size = New Size(80, 28)
-                    .Location = New Point(4 + ((wI - 1) Mod 12) * 83, 22 + ((wI - 1) \ 12) * 31)
+                    .Size = New Size(80, 24)
+                    .Location = New Point(4 + ((wI - 1) Mod 12) * 83, 20 + ((wI - 1) \ 12) * 26)
                     .Visible = False
                 End With
                 AddHandler mlblKey(wI).Click, AddressOf subKey_Click
                 Controls.Add(mlblKey(wI))
             Next
             mlblMsg.Location = New Point(4, 2)
-            mlblMsg.Size = New Size(700, 20)
+            mlblMsg.Size = New Size(700, 16)
             mpbr.Location = New Point(710, 4)
             mpbr.Size = New Size(280, 16)
             mpbr.Visible = False
