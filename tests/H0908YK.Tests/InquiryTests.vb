@@ -71,6 +71,25 @@ Public Class InquiryTests
     End Sub
 
     <Fact>
+    Public Sub F12WritesTheStoreCodeAndF1PutsItBackWhenTheMasterSays3()
+        Sql("DELETE FROM sname WHERE kaisya = 9", "INSERT INTO sname VALUES (9, 999, 251, '', 3)")
+        Dim during As String = Nothing
+        Try
+            Run([On](GetType(Frmプリント範囲), Sub()
+                                                  gFrmプリント範囲.txt店舗From.Text = "5"
+                                                  Press(gFrmプリント範囲, Keys.F12)
+                                                  during = ReadIni().Xml店舗
+                                              End Sub),
+                [On](GetType(Frm売掛繰越), Sub() Press(gFrm売掛繰越, Keys.F1)),
+                [On](GetType(Frmプリント範囲), Sub() Press(gFrmプリント範囲, Keys.F1)))
+        Finally
+            Sql("DELETE FROM sname WHERE kaisya = 9")
+        End Try
+        Assert.Equal("5", during)
+        Assert.Equal("1", ReadIni().Xml店舗)
+    End Sub
+
+    <Fact>
     Public Sub StaffRangeWithoutStaff()
         InquireNothing("50", "60", "1", "2024/02")
         Assert.Equal({"売掛対象 担当者はありませんでした。"}, Messages)

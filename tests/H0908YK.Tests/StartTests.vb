@@ -12,6 +12,7 @@ Public Class StartTests
         Using p As Process = Process.Start(psi)
             Dim out As String = p.StandardOutput.ReadToEnd()
             Assert.True(p.WaitForExit(60000))
+            Assert.Equal(0, p.ExitCode)
             Return out
         End Using
     End Function
