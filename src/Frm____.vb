@@ -374,11 +374,11 @@ Public Class Frm売掛繰越
             ' CType to Long throws on a DBNull cell, so a null code or amount stops the export.
             ' Any fraction is rounded half to even, so 2.5 gives 2.
             strWKCSVItem = strWKCSVItem & Format(CType(wrowData.Item("TANTO"), Long), "0") & ","
-            ' Names are written without quotes, so a comma inside a name adds an extra field to
-            ' that line.
-            strWKCSVItem = strWKCSVItem & CType(wrowData.Item("T_NAME"), String) & ","
+            ' A name with a comma, a quote or a line break is written in quotes, so that it stays
+            ' one field.
+            strWKCSVItem = strWKCSVItem & fncCSV_Quote(CType(wrowData.Item("T_NAME"), String)) & ","
             strWKCSVItem = strWKCSVItem & Format(CType(wrowData.Item("KYAKU"), Long), "0") & ","
-            strWKCSVItem = strWKCSVItem & CType(wrowData.Item("K_NAME"), String) & ","
+            strWKCSVItem = strWKCSVItem & fncCSV_Quote(CType(wrowData.Item("K_NAME"), String)) & ","
             strWKCSVItem = strWKCSVItem & Format(CType(wrowData.Item("ZENZAN"), Long), "0") & ","
             strWKCSVItem = strWKCSVItem & Format(CType(wrowData.Item("NYUKIN"), Long), "0") & ","
             strWKCSVItem = strWKCSVItem & Format(CType(wrowData.Item("URI"), Long), "0") & ","
@@ -398,6 +398,14 @@ Public Class Frm売掛繰越
 
         Next
 
+    End Function
+
+    '********************************************************************************
+    '*  [処理概要]  ＣＳＶ項目の囲み（カンマ・引用符・改行を含む項目を""で囲む）
+    '********************************************************************************
+    Private Function fncCSV_Quote(ByVal strItem As String) As String
+        If strItem.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return strItem
+        Return """" & Replace(strItem, """", """""") & """"
     End Function
 
 #End Region

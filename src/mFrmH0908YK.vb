@@ -576,20 +576,22 @@ Public Class mFrmH0908YK
         End With
     End Sub
     ''' <summary>
-    ''' Forces the store item's flag to 1 only for the name lookup, then restores it from this
-    ''' form's own item data. The print-range form keeps its setting after the call.
+    ''' Forces the store item's flag to 1 only for the name lookup, then restores the flag it had
+    ''' before. The print-range form keeps its setting after the call.
     ''' </summary>
     Public Function FncTenpo_Nm_Get(ByVal intCd As Integer) As String
         Dim wstrNM As String
+        Dim wintFlag As Integer
         wstrNM = ""
 
         With gFrmプリント範囲              '       'プリント範囲
 
             '店舗強制表示型
             '-----------------
+            wintFlag = .gudt項目Data(1).mintFlag
             .gudt項目Data(1).mintFlag = 1
             wstrNM = .fncTenpo_Nm_Get(intCd)
-            .gudt項目Data(1).mintFlag = gudt項目Data(1).mintFlag
+            .gudt項目Data(1).mintFlag = wintFlag
 
         End With
 
