@@ -889,9 +889,8 @@ Public Class mFrmH0908YK
 
     End Sub
     ''' <summary>
-    ''' Fills one report header slot from a comma-split line. The constants from C_商品T to C_レジT are
-    ''' used only as the numbers 18 to 30, so renumbering them would move these fields. A line with
-    ''' fewer than 31 fields raises an exception.
+    ''' Fills one report header slot from a comma-split line. A line with fewer than 31 fields raises
+    ''' an exception.
     ''' </summary>
     Private Sub sub帳票ヘッダー項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
         '----------------------------------
@@ -916,19 +915,19 @@ Public Class mFrmH0908YK
             .mstrHeaderNm15 = strData(15) 'ヘッダー名称15
             .mstrHeaderNm16 = strData(16) 'ヘッダー名称16
             .mstrHeaderNm17 = strData(17) 'ヘッダー名称17
-            .mstrHeaderNm18 = strData(C_商品T) 'ヘッダー名称18
-            .mstrHeaderNm19 = strData(C_得意先F) 'ヘッダー名称19
-            .mstrHeaderNm20 = strData(C_得意先T) 'ヘッダー名称20
-            .mstrHeaderNm21 = strData(C_担当者F) 'ヘッダー名称21
-            .mstrHeaderNm22 = strData(C_担当者T) 'ヘッダー名称22
-            .mstrHeaderNm23 = strData(C_クラスF) 'ヘッダー名称23
-            .mstrHeaderNm24 = strData(C_クラスT) 'ヘッダー名称24
-            .mstrHeaderNm25 = strData(C_委託F) 'ヘッダー名称25
-            .mstrHeaderNm26 = strData(C_委託T) 'ヘッダー名称26
-            .mstrHeaderNm27 = strData(C_レポートF) 'ヘッダー名称27
-            .mstrHeaderNm28 = strData(C_レポートT) 'ヘッダー名称28
-            .mstrHeaderNm29 = strData(C_レジF) 'ヘッダー名称29
-            .mstrHeaderNm30 = strData(C_レジT) 'ヘッダー名称30
+            .mstrHeaderNm18 = strData(18) 'ヘッダー名称18
+            .mstrHeaderNm19 = strData(19) 'ヘッダー名称19
+            .mstrHeaderNm20 = strData(20) 'ヘッダー名称20
+            .mstrHeaderNm21 = strData(21) 'ヘッダー名称21
+            .mstrHeaderNm22 = strData(22) 'ヘッダー名称22
+            .mstrHeaderNm23 = strData(23) 'ヘッダー名称23
+            .mstrHeaderNm24 = strData(24) 'ヘッダー名称24
+            .mstrHeaderNm25 = strData(25) 'ヘッダー名称25
+            .mstrHeaderNm26 = strData(26) 'ヘッダー名称26
+            .mstrHeaderNm27 = strData(27) 'ヘッダー名称27
+            .mstrHeaderNm28 = strData(28) 'ヘッダー名称28
+            .mstrHeaderNm29 = strData(29) 'ヘッダー名称29
+            .mstrHeaderNm30 = strData(30) 'ヘッダー名称30
 
         End With
 
@@ -936,8 +935,7 @@ Public Class mFrmH0908YK
     ''' <summary>
     ''' Fills one check box group from a comma-split line laid out as flag, name, position, size,
     ''' then six blocks of flag, X, Y and name. Each box whose flag field is 2 starts checked,
-    ''' independently of the others. Fields 18 to 30 are read through the constants that equal those
-    ''' numbers.
+    ''' independently of the others.
     ''' </summary>
     Private Sub subチェックボックス定義変換処理(ByVal strData() As String, ByVal intI As Integer)
         'Xml 例　フラグ,ラジオボックス名称,新規変更フラグ,ボックス座標Ｘ,y,ボックス　長さWidth,Height,Flag1,Flag1_X,Flag1_Y 
@@ -967,22 +965,22 @@ Public Class mFrmH0908YK
             .mblnchkNm3Flag = strData(15)
             .mintchkNm3_X = strData(16)
             .mintchkNm3_Y = strData(17)
-            .mstrchkNm3 = strData(C_商品T)
+            .mstrchkNm3 = strData(18)
 
-            .mblnchkNm4Flag = strData(C_得意先F)
-            .mintchkNm4_X = strData(C_得意先T)
-            .mintchkNm4_Y = strData(C_担当者F)
-            .mstrchkNm4 = strData(C_担当者T)
+            .mblnchkNm4Flag = strData(19)
+            .mintchkNm4_X = strData(20)
+            .mintchkNm4_Y = strData(21)
+            .mstrchkNm4 = strData(22)
 
-            .mblnchkNm5Flag = strData(C_クラスF)
-            .mintchkNm5_X = strData(C_クラスT)
-            .mintchkNm5_Y = strData(C_委託F)
-            .mstrchkNm5 = strData(C_委託T)
+            .mblnchkNm5Flag = strData(23)
+            .mintchkNm5_X = strData(24)
+            .mintchkNm5_Y = strData(25)
+            .mstrchkNm5 = strData(26)
 
-            .mblnchkNm6Flag = strData(C_レポートF)
-            .mintchkNm6_X = strData(C_レポートT)
-            .mintchkNm6_Y = strData(C_レジF)
-            .mstrchkNm6 = strData(C_レジT)
+            .mblnchkNm6Flag = strData(27)
+            .mintchkNm6_X = strData(28)
+            .mintchkNm6_Y = strData(29)
+            .mstrchkNm6 = strData(30)
 
             ' CInt raises an exception when a flag field is empty or not numeric, so every
             ' definition line needs numeric flags in fields 7, 11, 15, 19, 23 and 27.
@@ -995,13 +993,13 @@ Public Class mFrmH0908YK
             If CInt(strData(15)) = 2 Then
                 .mblnchkNm3_Chk = True
             End If
-            If CInt(strData(C_得意先F)) = 2 Then
+            If CInt(strData(19)) = 2 Then
                 .mblnchkNm4_Chk = True
             End If
-            If CInt(strData(C_クラスF)) = 2 Then
+            If CInt(strData(23)) = 2 Then
                 .mblnchkNm5_Chk = True
             End If
-            If CInt(strData(C_レポートF)) = 2 Then
+            If CInt(strData(27)) = 2 Then
                 .mblnchkNm6_Chk = True
             End If
 
@@ -1038,22 +1036,22 @@ Public Class mFrmH0908YK
             .mblnchkNm3Flag = strData(15)
             .mintchkNm3_X = strData(16)
             .mintchkNm3_Y = strData(17)
-            .mstrchkNm3 = strData(C_商品T)
+            .mstrchkNm3 = strData(18)
 
-            .mblnchkNm4Flag = strData(C_得意先F)
-            .mintchkNm4_X = strData(C_得意先T)
-            .mintchkNm4_Y = strData(C_担当者F)
-            .mstrchkNm4 = strData(C_担当者T)
+            .mblnchkNm4Flag = strData(19)
+            .mintchkNm4_X = strData(20)
+            .mintchkNm4_Y = strData(21)
+            .mstrchkNm4 = strData(22)
 
-            .mblnchkNm5Flag = strData(C_クラスF)
-            .mintchkNm5_X = strData(C_クラスT)
-            .mintchkNm5_Y = strData(C_委託F)
-            .mstrchkNm5 = strData(C_委託T)
+            .mblnchkNm5Flag = strData(23)
+            .mintchkNm5_X = strData(24)
+            .mintchkNm5_Y = strData(25)
+            .mstrchkNm5 = strData(26)
 
-            .mblnchkNm6Flag = strData(C_レポートF)
-            .mintchkNm6_X = strData(C_レポートT)
-            .mintchkNm6_Y = strData(C_レジF)
-            .mstrchkNm6 = strData(C_レジT)
+            .mblnchkNm6Flag = strData(27)
+            .mintchkNm6_X = strData(28)
+            .mintchkNm6_Y = strData(29)
+            .mstrchkNm6 = strData(30)
 
             If CInt(strData(7)) = 2 Then
                 .mblnchkNm1_Chk = True
@@ -1061,11 +1059,11 @@ Public Class mFrmH0908YK
                 .mblnchkNm2_Chk = True
             ElseIf CInt(strData(15)) = 2 Then
                 .mblnchkNm3_Chk = True
-            ElseIf CInt(strData(C_得意先F)) = 2 Then
+            ElseIf CInt(strData(19)) = 2 Then
                 .mblnchkNm4_Chk = True
-            ElseIf CInt(strData(C_クラスF)) = 2 Then
+            ElseIf CInt(strData(23)) = 2 Then
                 .mblnchkNm5_Chk = True
-            ElseIf CInt(strData(C_レポートF)) = 2 Then
+            ElseIf CInt(strData(27)) = 2 Then
                 .mblnchkNm6_Chk = True
             End If
 
@@ -1102,7 +1100,7 @@ Public Class mFrmH0908YK
             .mintNnsMaxByte = strData(15)
             .mintCopyFlag = strData(16)
             .mstrMemo1 = strData(17)         'Memo
-            .mstrMemo2 = strData(C_商品T)         'Memo
+            .mstrMemo2 = strData(18)         'Memo
         End With
     End Sub
 
@@ -1980,9 +1978,9 @@ Public Class mFrmH0908YK
                     '------------------------
                 Case C_レポートF
                     wintToDD = .txtレポートFrom.Text                '締日
-                    ' C_レジF is 29, so this accepts closing days 1 to 28 and 99 for month end. Any
-                    ' other value, including 0, shows the message and moves focus back.
-                    If (wintToDD > 0 And wintToDD < C_レジF) Or wintToDD = 99 Then
+                    ' This accepts closing days 1 to 28 and 99 for month end. Any other value,
+                    ' including 0, shows the message and moves focus back.
+                    If (wintToDD > 0 And wintToDD < 29) Or wintToDD = 99 Then
 
                         Call Sub日付設定処理()
 
