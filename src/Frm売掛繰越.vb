@@ -127,7 +127,7 @@ Public Class Frm売掛繰越
     '********************************************************************************
     '*  [処理概要]  キー制御(KeyDown)
     '********************************************************************************
-    Private Sub mFrmH0908YK_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Frm売掛繰越_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         'F1～F12が押された時はCntFPの該当ファンクションを呼び出す
         If e.KeyCode >= System.Windows.Forms.Keys.F1 And e.KeyCode <= System.Windows.Forms.Keys.F12 Then
             ' Keys.F1 is 112, so subtracting 111 maps F1 to 1 and F12 to 12, matching the key

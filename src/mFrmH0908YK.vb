@@ -380,7 +380,7 @@ Public Class mFrmH0908YK
     ''' Sets up and opens the print-range form as a modal dialog. All inquiry work happens in its
     ''' event handlers. When the dialog closes, this form closes too.
     ''' </summary>
-    Private Sub FrmH0908YK_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub mFrmH0908YK_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
         Dim wkI As Integer
         Dim wkTax_Date As Integer
         wkTax_Date = Format(Now(), "dd")

@@ -5,7 +5,7 @@ Namespace My
             Me.MainForm = Global.H0908YK.mFrmH0908YK
             ' F1 closes the main form from inside the print-range screen's modal loop; under Mono the
             ' message loop then never ends. That close waits until the screen's ShowDialog returns,
-            ' where FrmH0908YK_Shown closes the main form again.
+            ' where mFrmH0908YK_Shown closes the main form again.
             AddHandler Me.MainForm.FormClosing, Sub(sender, e) e.Cancel = gFrmプリント範囲 IsNot Nothing AndAlso gFrmプリント範囲.Modal
             ' Mono neither disposes its message boxes nor dialogs that ShowDialog showed, and a form
             ' finalized after the form that owns it fails at the end. They are finalized while their
