@@ -181,8 +181,6 @@ Public Class Frm売掛繰越
                 CntFP.cntsubFP_Disp(5)
         End Select
 
-        e = 0
-
     End Sub
 
 #End Region
@@ -216,9 +214,7 @@ Public Class Frm売掛繰越
         gobjCommDB.mstrCSV_Write_Filter = "CSVファイル(*.csv)|*.CSV"
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".CSV"
         Call gobjCommDB.pfcCSV_Write_Main()
-        Dim wFileName As String
         Dim wSTIN As Integer
-        wFileName = gobjCommDB.mstrCSV_Write_File_Name
         wSTIN = gobjCommDB.mintCSV_Write_Status
         ' Status 0 means a file was chosen, 1 means no file, 2 means Cancel, and any other value
         ' is treated as an error (message 20).
@@ -352,12 +348,8 @@ Public Class Frm売掛繰越
         Dim strWKCSVItem As String
         Dim i_row As Integer
         Dim i_column As Integer
-        Dim val As Decimal
-        Dim wColumnCount As Integer
-        wColumnCount = gdtbMain.Columns.Count   'Main_DataSet（仮データ）を使用する
         'ProBarの値の宣言
         i_column = 0        '列
-        val = 0             '行
         'ProBarの状態
         gFrmプリント範囲.CntFP.mcntFPintPbar(0) = gdtbMain.Rows.Count
         gFrmプリント範囲.CntFP.mcntFPintPbar(1) = i_column

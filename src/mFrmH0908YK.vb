@@ -382,11 +382,6 @@ Public Class mFrmH0908YK
     ''' </summary>
     Private Sub mFrmH0908YK_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
         Dim wkI As Integer
-        Dim wkTax_Date As Integer
-        wkTax_Date = Format(Now(), "dd")
-        If wkTax_Date > 28 Then
-            wkTax_Date = 99
-        End If
 
         ' While this flag is True, the change handlers return at once, so filling in the controls
         ' below doesn't trigger date or check box logic.
@@ -651,7 +646,6 @@ Public Class mFrmH0908YK
                 ' the Close in the Try block.
                 sr.Close()
                 End
-                Exit Sub
             End Try
         Else                 'ファイルは存在しない。
             '-------------------------------
@@ -777,7 +771,6 @@ Public Class mFrmH0908YK
         '        NoteFlag(0:Controp,1:注意事項),NoteContents,ToTxtFlag,InitFrom,InitTo,
         '        NnsMaxByte(入力制限Byte),CopyFlag(KeyF4使用）
         '--------------------------------------------------------------------------
-        Dim i As Integer
         Dim strData() As String
 
         'Dummy項目取得　前画面の項目を引き継ぐため必要
@@ -1999,10 +1992,8 @@ Public Class mFrmH0908YK
     End Sub
     Private Sub Sub日付設定処理()
         Dim wintDD As Integer
-        Dim wint年月 As Integer
 
         With gFrmプリント範囲             'プリント範囲
-            wint年月 = Replace(.txt年月From.Text, "/", "")        'FROM年月
 
             '締切日　設定
             wintDD = .txtレポートFrom.Text
@@ -2048,7 +2039,6 @@ Public Class mFrmH0908YK
         '-------------------------------------
         'Rbn1ラジオボックスクリック処理時
         '-------------------------------------
-        Dim wintCnt As Integer
 
         If mblnFrmChg_Cancel Then Exit Sub          'Frm変更処理中　
 
@@ -2070,7 +2060,6 @@ Public Class mFrmH0908YK
         '-------------------------------------
         'Rbn2ラジオボックスクリック処理時
         '-------------------------------------
-        Dim wintCnt As Integer
 
         If mblnFrmChg_Cancel Then Exit Sub      'Frm変更処理中　
 
@@ -2087,8 +2076,6 @@ Public Class mFrmH0908YK
         '-------------------------------------
         'Rbn3ラジオボックスクリック処理時
         '-------------------------------------
-        Dim wintCnt As Integer
-        Dim wFlg As Boolean
 
         If mblnFrmChg_Cancel Then Exit Sub      'Frm変更処理中　
 
@@ -2109,7 +2096,6 @@ Public Class mFrmH0908YK
         '-------------------------------------
         'Chk1チェックボックスクリック処理時
         '-------------------------------------
-        Dim wintCnt As Integer
 
         If mblnFrmChg_Cancel Then Exit Sub      'Frm変更処理中　
 
@@ -2144,7 +2130,6 @@ Public Class mFrmH0908YK
         '-------------------------------------
         'Chk2チェックボックスクリック処理時
         '-------------------------------------
-        Dim wintCnt As Integer
 
         If mblnFrmChg_Cancel Then Exit Sub      'Frm変更処理中　
 
@@ -2165,7 +2150,6 @@ Public Class mFrmH0908YK
         '-------------------------------------
         'プリント範囲画面表示時
         '-------------------------------------
-        Dim wintCnt As Integer
 
         With gFrmプリント範囲
             .txt日付From.Visible = False
@@ -2191,11 +2175,6 @@ Public Class mFrmH0908YK
     '終了処理
     '=========================================================
     Public Sub gFrmプリント範囲_Out(ByVal e As Integer)
-        Dim wstr担当者 As String
-
-        Dim wintMsg_No As Integer
-        wintMsg_No = 0
-
         mblnFrmChg_Cancel = True
 
         '-------------------------------------
@@ -2322,8 +2301,6 @@ Public Class mFrmH0908YK
         gobjCommDB.pfcCSV_Write_Main()
 
 
-        Dim wstrStatus As String
-        wstrStatus = gobjCommDB.mstrCSV_Write_File_Name    'Form渡し変数
         wintRtn_G = gobjCommDB.mintCSV_Write_Status
 
         '----------------------------------
