@@ -145,7 +145,14 @@ Friend Module TestUi
                 Messages.Add(CStr(top.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(top)))
                 top.Close()
                 Exit Sub
-            Case "DialogForm"                                   'SaveFileDialog
+            Case "DialogForm"                                   'SaveFileDialog, once Mono has listed its folder
+                For Each c As Control In top.Controls
+                    If c.GetType.Name = "MWFFileView" Then
+                        Dim vfs As Object = c.GetType.GetField("vfs", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(c)
+                        Dim worker = CType(vfs.GetType.GetField("worker", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(vfs), Threading.Thread)
+                        If worker IsNot Nothing AndAlso worker.IsAlive Then Exit Sub
+                    End If
+                Next
                 Dim name As String = Answers.Dequeue()
                 For Each c As Control In top.Controls
                     If c.GetType Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = name
